@@ -1,6 +1,6 @@
 ''' <summary>
-''' Registers global hotkeys through user32.dll for its own window, which receives WM_HOTKEY, and
-''' raises HotkeyPressed with the Hotkey registered under the pressed id.
+''' Registers global hotkeys through user32.dll for a window of the form's, which receives
+''' WM_HOTKEY, and raises HotkeyPressed with the Hotkey registered under the pressed id.
 ''' </summary>
 Public Class HotkeyManager
     Inherits NativeWindow
@@ -19,8 +19,8 @@ Public Class HotkeyManager
     Public Event HotkeyPressed(ByVal sender As Object, ByVal e As HotkeyEventArgs)
 
     Public Sub New(ByVal form As Form)
-        ' Mono's NativeWindow needs a Caption.
-        Me.CreateHandle(New CreateParams() With {.Caption = form.Name})
+        ' The form owns the window and destroys it with its own; Mono's NativeWindow needs a Caption.
+        Me.CreateHandle(New CreateParams() With {.Caption = form.Name, .Parent = form.Handle})
     End Sub
 
     ''' <summary>
@@ -71,13 +71,13 @@ Public Class HotkeyManager
     End Sub
 
     ''' <summary>
-    ''' Unregisters every hotkey still registered and lets go of the window.
+    ''' Unregisters every hotkey still registered and lets go of the window, which goes with the form.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each id As Integer In hotkeys.Keys.ToArray()
             UnregisterHotKey(id, False)
         Next
-        Me.DestroyHandle()
+        Me.ReleaseHandle()
     End Sub
 
 End Class
