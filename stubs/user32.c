@@ -75,7 +75,8 @@ int RegisterHotKey(long hwnd, int id, unsigned int fsModifiers, unsigned int vk)
             return 0;
         }
     registrations[count++] = r;
-    XGrabKey(display, r.code, r.mask, DefaultRootWindow(display), False, GrabModeAsync, GrabModeAsync);
+    if (r.code) /* a key without a keysym here is kept but not grabbed: keycode 0 would grab every key */
+        XGrabKey(display, r.code, r.mask, DefaultRootWindow(display), False, GrabModeAsync, GrabModeAsync);
     XFlush(display);
     pthread_mutex_unlock(&lock);
     return 1;
@@ -86,12 +87,12 @@ int UnregisterHotKey(long hwnd, int id) {
     pthread_mutex_lock(&lock);
     for (int i = 0; i < count; i++)
         if (registrations[i].hwnd == hwnd && registrations[i].id == id) {
-            XUngrabKey(display, registrations[i].code, registrations[i].mask, DefaultRootWindow(display));
+            if (registrations[i].code) XUngrabKey(display, registrations[i].code, registrations[i].mask, DefaultRootWindow(display));
             registrations[i--] = registrations[--count];
             found = 1;
         }
     if (display) XFlush(display);
     pthread_mutex_unlock(&lock);
-    errno = found ? errno : ERROR_HOTKEY_NOT_REGISTERED;
+    if (!found) errno = ERROR_HOTKEY_NOT_REGISTERED;
     return found;
 }
