@@ -44,7 +44,7 @@ Public Class Form1
         'Since they have meaning only in combination with other keys
         'Plus Winkeys are not supported 
 
-        Dim AllKeys As Keys() = New Keys() {Keys.A, Keys.C, Keys.D, Keys.E, Keys.F, Keys.G, Keys.H, _
+        Dim AllKeys As Keys() = New Keys() {Keys.A, Keys.B, Keys.C, Keys.D, Keys.E, Keys.F, Keys.G, Keys.H, _
         Keys.I, Keys.J, Keys.K, Keys.L, Keys.M, Keys.N, Keys.O, Keys.P, Keys.Q, Keys.R, Keys.S, Keys.T, _
         Keys.U, Keys.V, Keys.W, Keys.X, Keys.Y, Keys.Z, Keys.D0, Keys.D1, Keys.D2, Keys.D3, Keys.D4, _
         Keys.D5, Keys.D6, Keys.D7, Keys.D8, Keys.D9, Keys.Delete, Keys.Down, Keys.End, Keys.F1, _
@@ -146,15 +146,13 @@ Public Class Form1
 
         Try
 
-            ' The selected Hotkey is edited in place before Replace is called, so the list entry
-            ' and the object passed to hkM are the same instance.
-            theHotkey = DirectCast(Me.ListBox1.SelectedItem, Hotkey)
-            theHotkey.Data = Me.GetKeyData()
+            ' A new Hotkey under the selected id, so the list entry keeps its keys if Replace throws.
+            theHotkey = New Hotkey(DirectCast(Me.ListBox1.SelectedItem, Hotkey).Id, Me.GetKeyData())
             ' The index is saved before the removal below, because removing the item loses the
             ' selection.
             Dim selectedIndex As Integer = Me.ListBox1.SelectedIndex
 
-            ' Whatever Replace returns is removed, and the edited object is put back at the saved
+            ' Whatever Replace returns is removed, and the new Hotkey is put in at the saved
             ' index, so its position in the list is kept.
             Me.ListBox1.Items.Remove(Me.hkM.Replace(theHotkey, True))
             Me.ListBox1.Items.Insert(selectedIndex, theHotkey)

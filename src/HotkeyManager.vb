@@ -53,7 +53,13 @@ Public Class HotkeyManager
         Dim old As Hotkey = Nothing
         hotkeys.TryGetValue(hotkey.Id, old)
         UnregisterHotKey(hotkey.Id, throwOnError)
-        RegisterHotKey(hotkey, throwOnError)
+        Try
+            RegisterHotKey(hotkey, throwOnError)
+        Catch When old IsNot Nothing
+            ' The old keys stay registered when the new ones are refused.
+            RegisterHotKey(old, False)
+            Throw
+        End Try
         Return old
     End Function
 
