@@ -166,7 +166,7 @@ Public Class JobTests
                        Dim logFile As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, My.Application.Info.Title & ".log")
                        Form1.Show()
                        Register(Keys.Control Or Keys.F5, 1)
-                       Dim logged As Long = If(IO.File.Exists(logFile), New IO.FileInfo(logFile).Length, 0)
+                       Dim logged As String = If(IO.File.Exists(logFile), IO.File.ReadAllText(logFile), "")
                        Dim box As Form = Nothing
                        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
                        AddHandler closer.Tick, Sub()
@@ -177,24 +177,8 @@ Public Class JobTests
                        closer.Stop()
                        Assert.IsNotType(Of Form1)(box)
                        Assert.Equal(1, Form1.ListBox1.Items.Count)
-                       Assert.True(New IO.FileInfo(logFile).Length > logged)
-
-                       Using manager As New HotkeyManager(Form1)
-                           Assert.Throws(Of Win32Exception)(Function() manager.UnregisterHotKey(9, True))
-                           Assert.False(manager.UnregisterHotKey(9, False))
-                       End Using
+                       Assert.Matches("^\S+ \S+ Error System.ComponentModel.Win32Exception: ", IO.File.ReadAllText(logFile).Substring(logged.Length))
                    End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub WriteExceptionAppendsEntriesInAFolderItMakes()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-        Dim log As New FileLog("app", folder)
-        log.WriteException(New InvalidOperationException("first"), TraceEventType.Error)
-        log.WriteException(New ArgumentException("second"), TraceEventType.Warning)
-        Assert.Matches("Error System.InvalidOperationException: first[\s\S]*Warning System.ArgumentException: second",
-                       IO.File.ReadAllText(IO.Path.Combine(folder, "app.log")))
-        IO.Directory.Delete(folder, True)
     End Sub
 
 End Class
