@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.Shortcut
-
 ''' <summary>
 ''' Lets the user build a shortcut from the Ctrl, Alt and Shift checkboxes plus a key from
 ''' KeyComboBox, registers, replaces or removes it through hkM, and keeps ListBox1 as the list of
