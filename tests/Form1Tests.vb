@@ -1,9 +1,9 @@
 ''' <summary>
-''' The jobs of the hotkey manager. Each runs on a thread of its own, which gets new default instances
-''' of aim and Form1 (My.Forms keeps one set a thread). Hotkeys are pressed with xdotool on the X
-''' display where the stand-in for user32.dll grabs them.
+''' The hotkey manager, through aim and Form1. Each test runs on a thread of its own, which gets new
+''' default instances of aim and Form1 (My.Forms keeps one set a thread). Hotkeys are pressed with
+''' xdotool on the X display where the stand-in for user32.dll grabs them.
 ''' </summary>
-Public Class JobTests
+Public Class Form1Tests
 
     Private Shared Sub OnUiThread(ByVal test As Action)
         Dim failure As Exception = Nothing
